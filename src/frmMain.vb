@@ -67,7 +67,7 @@ Partial Public Class frmMain
         dataObj = Clipboard.GetDataObject
         ' The paste state is computed only here at startup. Afterwards only Cut and Copy change
         ' it, by turning it on.
-        If dataObj.GetDataPresent(DataFormats.Text) = True Then
+        If dataObj IsNot Nothing AndAlso dataObj.GetDataPresent(DataFormats.Text) = True Then
             mnuCtxPaste.Enabled = True
         Else
             mnuCtxPaste.Enabled = False

@@ -86,7 +86,7 @@ Public Class CScrambleIC
             strBuff &= EncryptLine(GenerateCogs())
 
             ' Encrypt the text data line by line, preserving the leading spaces
-            strLines = strData.Split(vbNewLine)
+            strLines = strData.Replace(vbCrLf, vbLf).Split(vbLf)
             For i = 0 To strLines.Length - 1
                 Dim strLine As String = strLines(i)
                 x = 0

@@ -387,8 +387,8 @@ Partial Public Class frmMain
         End If
 
         'blank the text
-        m_bDirty = False
         txtText.Clear()
+        m_bDirty = False
 
         m_strFileName = "Untitled"
         m_strFullFilePath = ""

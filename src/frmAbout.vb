@@ -36,6 +36,7 @@ Public Class frmAbout
     ''' considerable, depending on your machine.</remarks>
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
 
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Hide()
 
     End Sub

@@ -162,7 +162,9 @@ Public Class frmKeyManager
 
     Private Sub Done()
         ' The form is hidden rather than closed, so it and its collections stay alive. ScanKeys
-        ' can refresh them on reuse.
+        ' can refresh them on reuse. Setting DialogResult first ends the modal loop, so the main
+        ' window is enabled again.
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
     End Sub
 

@@ -12,6 +12,8 @@ Public Class frmRequestPasskey
 
     Private Sub cmdEnter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnter.Click
         ' Hiding instead of closing keeps the form alive, so the caller can still read txtPasskey.
+        ' Setting DialogResult first ends the modal loop, so the calling window is enabled again.
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Hide()
     End Sub
 

@@ -178,6 +178,7 @@ Public Class EditorTests
                 editor.mnuICEKeys.PerformClick()
             End Using
 
+            Assert.True(editor.Enabled)
             Assert.Equal("alice", own.SubItems(1).Text)
             Assert.Equal((New CScrambleIC).ParseKey(KeyToken(PublicKeys, "alice")).DateCreated.ToString, own.SubItems(2).Text)
             Assert.Equal("bob", imported.SubItems(1).Text)
@@ -193,6 +194,7 @@ Public Class EditorTests
                 editor.mnuICEEncrypt.PerformClick()
             End Using
 
+            Assert.True(editor.Enabled)
             Assert.StartsWith("-", editor.txtText.Text)
             Assert.True(CScrambleIC.CheckSig(editor.txtText.Text))
             Assert.True(editor.mnuICEDecrypt.Enabled And editor.mnuCtxDecrypt.Enabled And editor.btnBarDecrypt.Enabled)
@@ -278,6 +280,7 @@ Public Class EditorTests
                 editor.mnuHelpAbout.PerformClick()
             End Using
 
+            Assert.True(editor.Enabled)
             Assert.StartsWith("ScrambleIC (C) 2004", about)
         End Using
     End Sub

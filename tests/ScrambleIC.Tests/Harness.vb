@@ -21,12 +21,6 @@ Public Class DialogAnswers
         m_timer.Start()
     End Sub
 
-    Public ReadOnly Property AllAnswered As Boolean
-        Get
-            Return m_answers.Count = 0
-        End Get
-    End Property
-
     Private Sub m_timer_Tick(sender As Object, e As EventArgs) Handles m_timer.Tick
         m_handled.RemoveAll(Function(f) Not f.Visible)
         For Each f As Form In New ArrayList(Application.OpenForms)

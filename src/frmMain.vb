@@ -696,6 +696,7 @@ Partial Public Class frmMain
             srSource.Close()
         Catch ex As FileNotFoundException
             MessageBox.Show("Could not find source key data.", "ScrambleIC Error")
+            Exit Sub
         End Try
 
         'check the existence of the target data
@@ -710,6 +711,7 @@ Partial Public Class frmMain
             srTarget.Close()
         Catch ex As FileNotFoundException
             MessageBox.Show("Could not find destination key data.", "ScrambleIC Error")
+            Exit Sub
         End Try
 
         'ready to request passkey at this point, if data available

@@ -255,6 +255,24 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub DecryptStopsWhereTheSendersKeyFileIsMissing()
+        Using editor = StartEditor()
+            Dim message = (New CScrambleIC).Encrypt(KeyToken(ImportedKeys, "bob"), KeyToken(PublicKeys, "alice"), "bobpk", "Hello")
+            editor.txtText.Text = message
+            ' bob stays listed from the start, but his key now stands under another file name.
+            File.Move(Path.Combine(ImportedKeys, "bob.ice"), Path.Combine(ImportedKeys, "bob-from-mail.ice"))
+
+            Using answers As New DialogAnswers(DialogAnswers.Proceed, "OK")
+                editor.mnuICEDecrypt.PerformClick()
+
+                Assert.Equal("Could not find source key data.", Assert.Single(answers.Messages))
+            End Using
+            Assert.True(editor.Enabled)
+            Assert.Equal(message, editor.txtText.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HelpTopicsFindsTheHelpPageBesideTheProgram()
         Assert.True(File.Exists(Application.StartupPath & "\Help\scrambleichelp.htm"))
 

@@ -440,7 +440,7 @@ Partial Public Class frmMain
 
         If result = DialogResult.OK Then
             ' The folder is stored so the next Open or Save As dialog starts there.
-            m_strFileDialogInitDir = diOpen.InitialDirectory
+            m_strFileDialogInitDir = Path.GetDirectoryName(diOpen.FileName)
             LoadFile(diOpen.FileName)
         End If
 

@@ -48,6 +48,7 @@ Public Class EditorTests
             End Using
             Assert.Equal("plain text", editor.txtText.Text)
             Assert.EndsWith("plain.txt - ScrambleIC", editor.Text)
+            Assert.Equal(Path.GetDirectoryName(file), editor.GetType().GetField("m_strFileDialogInitDir", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(editor))
             Assert.True(editor.mnuICEEncrypt.Enabled)
             Assert.False(editor.mnuICEDecrypt.Enabled)
         End Using

@@ -91,10 +91,10 @@ Public Class CScrambleIC
                 Dim strLine As String = strLines(i)
                 x = 0
                 For y = 0 To strLine.Length - 1
-                    If Not Char.IsWhiteSpace(strLine.Chars(y)) Then Exit For
+                    If strLine.Chars(y) <> " "c Then Exit For
                     If strLine.Chars(y) = " "c Then x += 1
                 Next y
-                strLines(i) = strLine.Trim()
+                strLines(i) = strLine.Substring(x)
                 strLines(i) = Chr(x + 32 + 1) & strLines(i) ' I would trim all leading spaces and dump the number on the front of the encrypted data, but no - this way it's more confusing. heh.
             Next i
 
@@ -274,7 +274,9 @@ Public Class CScrambleIC
                             Next y
                         End If
                         postf = strLine.Substring(strLine.Length - 1)
-                        If postf = "}"c Then
+                        ' Only a line that Encrypt split is 46 characters long before its leading
+                        ' spaces and ends in the continuation mark; a shorter one keeps its "}".
+                        If postf = "}"c And strLine.Length - x = 46 Then
                             strLine = strLine.Substring(0, strLine.Length - 1)
                         Else
                             If i < strLines.Length - 2 Then strLine &= vbNewLine
@@ -435,7 +437,7 @@ Public Class CScrambleIC
             ' Decrypt the PK if this is the source key and configure
             If bRequirePK Then
                 tmpKey.PK = DecryptPK(lines(2))
-                tmpKey.PKLength = Integer.Parse(AscW(tmpKey.PK.Substring(tmpKey.PK.Length - 1)) - 32)
+                tmpKey.PKLength = Integer.Parse(AscW(DescrambleLine(tmpKey.PK.Substring(tmpKey.PK.Length - 1))) - 32)
                 tmpKey.PK = tmpKey.PK.Substring(0, tmpKey.PK.Length - 1)
                 ' Hash (disposable)
                 tmpKey.Hash = DecryptLine(lines(3))
@@ -472,6 +474,9 @@ Public Class CScrambleIC
                 If m_alphanum(i) = ch Then Return m_code(i)
             End If
         Next i
+        ' A tab or a character past the marks (a non-ASCII letter) is kept as it is. Other
+        ' characters outside the alphabet cannot be kept, as they would break the line.
+        If AscW(ch) > __terminus Or ch = vbTab Then Return ch
 
     End Function
 
@@ -536,7 +541,7 @@ Public Class CScrambleIC
                 Dim arr() As Integer
                 count = Sequence.Length
                 ReDim arr(count)
-                arr = Sequence
+                arr = Sequence.Clone()
 
                 For i As Integer = 0 To (count - 1)
 

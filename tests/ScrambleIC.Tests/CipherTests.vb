@@ -14,7 +14,7 @@ Public Class CipherTests
 
     <Fact>
     Public Sub DecryptGivesBackEachLineOfTextWithLineFeeds()
-        Dim text = "Dear Bob," & vbLf & "    the meeting moves to the hall beside the old station on Friday." & vbLf & "Alice"
+        Dim text = "Dear Bob," & vbLf & "    the meeting moves to the hall beside the old station on Friday." & vbLf & "Café à" & vbTab & "{ 8 }" & vbLf & "Alice"
 
         Dim message = (New CScrambleIC).Encrypt(m_alice, m_bob, "alicepk", text)
 

@@ -160,7 +160,7 @@ Public Class CScrambleIC
     End Function
 
     Private Function ScrambleLine(ByVal strLine As String) As String
-        Dim strBuff As String
+        Dim strBuff As String = ""
         Dim i As Integer
 
         For i = 0 To strLine.Length - 1
@@ -708,6 +708,7 @@ Public Class CScrambleIC
                 ' Random string generation mode
                 Reset()
                 i = Nothing
+                If m_caChars.Length - len - 1 < 1 Then Throw New EncryptionException("The text is too long to fit in a block of " & m_iSize & " characters.")
                 ' Fetch our next available slot, accounting for run-off room
                 Do While (i = __null Or (m_caChars.Length - len - 1) < i)
                     i = Int((m_caChars.Length - 1) * NextRandom() + 1)
@@ -716,10 +717,14 @@ Public Class CScrambleIC
             Else
 
                 ' Fetch the next available field in our linked list
+                Dim iTries As Integer = 0
                 i = m_IDX.Pop()
                 ' If the _next_ index isn't empty, dump the popped index we just got and
-                ' pop another one, then delete the old index.
+                ' pop another one, then delete the old index. Once every index has been
+                ' tried, no two free fields are left side by side.
                 While Not VerifyEmptyIDX(i) Or Not VerifyEmptyIDX(i + 1)
+                    iTries += 1
+                    If iTries > m_caChars.Length Then Throw New EncryptionException("The passkey is too long to fit in the key.")
                     m_IDX.Push(i)
                     i = m_IDX.Pop()
                 End While

@@ -82,14 +82,27 @@ Public Class frmKeyManager
             'Create a new public key token file.
             Try
                 ' CreateNew throws IOException when the file already exists, which is how a
-                ' duplicate holder name is detected.
+                ' duplicate holder name is detected. Any other IOException is shown as it is.
                 fsFile = New System.IO.FileStream(Application.StartupPath & "\Public Keys\" & lKeyHolder & ".ice", IO.FileMode.CreateNew)
             Catch ex As System.IO.IOException
-                System.Windows.Forms.MessageBox.Show("A key for this name already exists.", "ScrambleIC Error", MessageBoxButtons.OK)
+                If System.IO.File.Exists(Application.StartupPath & "\Public Keys\" & lKeyHolder & ".ice") Then
+                    System.Windows.Forms.MessageBox.Show("A key for this name already exists.", "ScrambleIC Error", MessageBoxButtons.OK)
+                Else
+                    System.Windows.Forms.MessageBox.Show(ex.Message, "ScrambleIC Error", MessageBoxButtons.OK)
+                End If
                 Exit Sub
             End Try
 
-            lIceToken = iceScrambleIC.CreateKey(lKeyHolder, lPasskey)
+            Try
+                lIceToken = iceScrambleIC.CreateKey(lKeyHolder, lPasskey)
+            Catch ex As CScrambleIC.EncryptionException
+                ' A passkey or name too long for the key is refused, and the empty file made
+                ' above is removed, so that no unreadable key is left.
+                fsFile.Close()
+                System.IO.File.Delete(fsFile.Name)
+                System.Windows.Forms.MessageBox.Show(ex.Message, "ScrambleIC Error", MessageBoxButtons.OK)
+                Exit Sub
+            End Try
 
             swWrite = New System.IO.StreamWriter(fsFile)
             swWrite.Write(lIceToken)

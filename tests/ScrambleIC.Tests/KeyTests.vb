@@ -4,12 +4,16 @@ Public Class KeyTests
     <Fact>
     Public Sub NewKeyWritesTheHoldersKeyAndListsIt()
         ClearKeys()
-        Using manager As New frmKeyManager, answers As New DialogAnswers(DialogAnswers.NewKey("dave", "davepk"))
+        Using manager As New frmKeyManager, answers As New DialogAnswers(DialogAnswers.NewKey("dave", "davepk"), DialogAnswers.NewKey("", "pk"))
             ClickToolbar(manager.barMain, manager.btnNewKey)
 
             Assert.Equal("dave", (New CScrambleIC).ParseKey(KeyToken(PublicKeys, "dave")).Name)
             Assert.Equal("dave", Assert.Single(manager.lvwMyPublicKeys.Items.Cast(Of ListViewItem)).SubItems(1).Text)
             Assert.Equal("dave", manager.m_aPublicKeyNames("dave"))
+
+            ' A blank holder name makes a key with no name.
+            ClickToolbar(manager.barMain, manager.btnNewKey)
+            Assert.Equal("", (New CScrambleIC).ParseKey(KeyToken(PublicKeys, "")).Name)
         End Using
     End Sub
 
@@ -17,12 +21,15 @@ Public Class KeyTests
     Public Sub NewKeyRefusesABlankPasskeyAndAHolderWhoseKeyExists()
         ClearKeys()
         Dim existing = MakeKey(PublicKeys, "dave", "davepk")
-        Using manager As New frmKeyManager, answers As New DialogAnswers(DialogAnswers.NewKey("erin", ""), "OK", DialogAnswers.NewKey("dave", "other"), "OK")
-            ClickToolbar(manager.barMain, manager.btnNewKey)
-            ClickToolbar(manager.barMain, manager.btnNewKey)
+        Using manager As New frmKeyManager, answers As New DialogAnswers(DialogAnswers.NewKey("erin", ""), "OK", DialogAnswers.NewKey("dave", "other"), "OK",
+                                                                            DialogAnswers.NewKey("erin", New String("p"c, 46)), "OK", DialogAnswers.NewKey(New String("e"c, 92), "pk"), "OK")
+            For i = 1 To 4
+                ClickToolbar(manager.barMain, manager.btnNewKey)
+            Next
 
-            Assert.Equal({"You cannot create a public key token with a blank passkey.", "A key for this name already exists."}, answers.Messages)
-            Assert.False(File.Exists(Path.Combine(PublicKeys, "erin.ice")))
+            Assert.Equal({"You cannot create a public key token with a blank passkey.", "A key for this name already exists.",
+                          "The passkey is too long to fit in the key.", "The text is too long to fit in a block of 92 characters."}, answers.Messages)
+            Assert.Equal({"dave.ice"}, Directory.GetFiles(PublicKeys).Select(Function(f) Path.GetFileName(f)))
             Assert.Equal(existing, KeyToken(PublicKeys, "dave"))
             Assert.Empty(manager.lvwMyPublicKeys.Items)
         End Using

@@ -139,8 +139,9 @@ Public Class frmKeyManager
                 Me.RemoveKeyFromListView(Me.lvwMyPublicKeys, lKeyName)
                 Try
                     ' Delete errors are ignored so that one missing file does not stop the
-                    ' remaining deletions.
-                    Kill(Application.StartupPath & "\Public Keys\" & lKeyName & ".ice")
+                    ' remaining deletions. File.Delete takes no wildcards, and a name with a
+                    ' folder separator in it names no file of this folder, so it is not deleted.
+                    If lKeyName.IndexOfAny("\/".ToCharArray()) < 0 Then System.IO.File.Delete(Application.StartupPath & "\Public Keys\" & lKeyName & ".ice")
                 Catch ex As Exception
 
                 End Try
@@ -161,13 +162,15 @@ Public Class frmKeyManager
                 Me.m_aImportedKeyNames.Remove(lKeyName)
                 Me.RemoveKeyFromListView(Me.lvwImportedKeys, lKeyName)
                 Try
-                    Kill(Application.StartupPath & "\Imported Keys\" & lKeyName & ".ice")
+                    If lKeyName.IndexOfAny("\/".ToCharArray()) < 0 Then System.IO.File.Delete(Application.StartupPath & "\Imported Keys\" & lKeyName & ".ice")
                 Catch ex As Exception
 
                 End Try
             Next
 
             aColKeysToDelete = Nothing
+            m_bHasCheckedPublicKeys = False
+            m_bHasCheckedImportedKeys = False
             Me.btnDeleteKey.Enabled = False
         End If
     End Sub
@@ -196,7 +199,7 @@ Public Class frmKeyManager
         Dim iItem As ListViewItem
 
         For lCount = 0 To lvw.Items.Count - 1
-            If lvw.Items(lCount).SubItems(0).Text = name Then
+            If lvw.Items(lCount).SubItems(1).Text = name Then
                 iItem = lvw.Items(lCount)
                 lvw.Items.Remove(iItem)
                 Exit Sub

@@ -238,6 +238,21 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
+        Dim result As DialogResult
+
+        ' Changed text is offered for saving first, as New and Open do.
+        If m_bDirty Then
+            result = SaveChangesPrompt()
+
+            If result = DialogResult.Yes Then
+                SaveFileAs()
+                If m_bDirty Then Exit Sub
+            ElseIf result = DialogResult.Cancel Then
+                Exit Sub
+
+            End If
+        End If
+
         m_frmRequestPK.Dispose()
         ' Disposing the main form ends Application.Run and so the application.
         Me.Dispose()
@@ -377,9 +392,10 @@ Partial Public Class frmMain
             result = SaveChangesPrompt()
 
             ' Yes always goes through the Save As dialog, even when the document already has a
-            ' path.
+            ' path. A cancelled Save As leaves the text unsaved, so it is kept.
             If result = DialogResult.Yes Then
                 SaveFileAs()
+                If m_bDirty Then Exit Sub
             ElseIf result = DialogResult.Cancel Then
                 Exit Sub
 
@@ -425,6 +441,7 @@ Partial Public Class frmMain
 
             If result = DialogResult.Yes Then
                 SaveFileAs()
+                If m_bDirty Then Exit Sub
             ElseIf result = DialogResult.Cancel Then
                 Exit Sub
 

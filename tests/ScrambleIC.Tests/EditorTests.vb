@@ -41,6 +41,14 @@ Public Class EditorTests
             IO.File.WriteAllText(file, "plain text")
             editor.txtText.Text = "changed"
 
+            ' A cancelled Save As keeps the changed text and opens nothing.
+            Using answers As New DialogAnswers("Yes", "Cancel")
+                editor.mnuFileOpen.PerformClick()
+
+                Assert.Contains("has changed", Assert.Single(answers.Messages))
+            End Using
+            Assert.Equal("changed", editor.txtText.Text)
+
             Using answers As New DialogAnswers("No", DialogAnswers.ChooseFile(file, "Open"))
                 editor.mnuFileOpen.PerformClick()
 
@@ -81,11 +89,14 @@ Public Class EditorTests
         Using editor = StartEditor()
             editor.txtText.Text = "draft"
 
-            Using answers As New DialogAnswers("No")
+            Using answers As New DialogAnswers("Yes", "Cancel", "No")
+                editor.mnuFileNew.PerformClick()
+                Assert.Equal("draft", editor.txtText.Text)
                 editor.mnuFileNew.PerformClick()
                 editor.mnuFileNew.PerformClick()
 
-                Assert.Contains("has changed", Assert.Single(answers.Messages))
+                Assert.Equal(2, answers.Messages.Count)
+                Assert.Contains("has changed", answers.Messages(1))
             End Using
             Assert.Equal("", editor.txtText.Text)
             Assert.Equal("Untitled - ScrambleIC", editor.Text)
@@ -93,11 +104,19 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub ExitClosesTheWindow()
+    Public Sub ExitAsksToSaveChangesThenClosesTheWindow()
         Dim editor = StartEditor()
+        Dim file = TempFile("exit.txt")
+        editor.txtText.Text = "draft"
 
-        editor.mnuFileExit.PerformClick()
+        Using answers As New DialogAnswers("Cancel", "Yes", DialogAnswers.ChooseFile(file, "Save"))
+            editor.mnuFileExit.PerformClick()
+            Assert.False(editor.IsDisposed)
+            editor.mnuFileExit.PerformClick()
 
+            Assert.Contains("has changed", answers.Messages(1))
+        End Using
+        Assert.Equal("draft", IO.File.ReadAllText(file))
         Assert.True(editor.IsDisposed)
     End Sub
 

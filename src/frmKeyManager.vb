@@ -265,7 +265,7 @@ Public Class frmKeyManager
         Dim di As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(Application.StartupPath & "\Public Keys\")
         Dim piceFiles() As System.IO.FileInfo = di.GetFiles("*.ice")
         For Each lFile In piceFiles
-            fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open)
+            fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
             sr = New System.IO.StreamReader(fsFileRead)
             lIceText = sr.ReadToEnd
             sr.Close()
@@ -286,7 +286,7 @@ Public Class frmKeyManager
         piceFiles = di.GetFiles("*.ice")
         For lCount = 0 To piceFiles.Length - 1
             lFile = piceFiles(lCount)
-            fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open)
+            fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
             sr = New System.IO.StreamReader(fsFileRead)
             lIceText = sr.ReadToEnd
             sr.Close()

@@ -337,11 +337,12 @@ Partial Public Class frmMain
         Try
             ' The stream only checks that the help file exists. The file itself is opened by the
             ' shell's default handler below.
-            fHelp = New FileStream(Application.StartupPath & "\Help\scrambleichelp.htm", FileMode.Open)
+            fHelp = New FileStream(Application.StartupPath & "\Help\scrambleichelp.htm", FileMode.Open, FileAccess.Read)
         Catch ex As FileNotFoundException
             MessageBox.Show("Could not find help file.", "ScrambleIC Error")
             Exit Sub
         End Try
+        fHelp.Close()
 
         Process.Start(Application.StartupPath & "\Help\scrambleichelp.htm")
     End Sub
@@ -470,7 +471,14 @@ Partial Public Class frmMain
         Else
             ' FileMode.Create truncates an existing file. StreamWriter writes UTF-8 without a byte
             ' order mark.
-            Dim fSaveAs As New FileStream(m_strFullFilePath, FileMode.Create)
+            Dim fSaveAs As FileStream
+            Try
+                fSaveAs = New FileStream(m_strFullFilePath, FileMode.Create)
+            Catch ex As UnauthorizedAccessException
+                ' A file that may not be written is left, and the text stays unsaved.
+                MessageBox.Show(ex.Message, "ScrambleIC Error")
+                Exit Sub
+            End Try
             Dim sw As New StreamWriter(fSaveAs)
 
             sw.Write(txtText.Text)
@@ -603,7 +611,7 @@ Partial Public Class frmMain
 
             ' The key name chosen in the dialog becomes a file name with the .ice extension under
             ' the keys folder.
-            fSource = New FileStream(Application.StartupPath & "\Public Keys\" & strSourceKey & ".ice", FileMode.Open)
+            fSource = New FileStream(Application.StartupPath & "\Public Keys\" & strSourceKey & ".ice", FileMode.Open, FileAccess.Read)
             srSource = New StreamReader(fSource)
 
             strSourceKeyData = srSource.ReadToEnd()
@@ -617,7 +625,7 @@ Partial Public Class frmMain
             Dim fTarget As FileStream
             Dim srTarget As StreamReader
 
-            fTarget = New FileStream(Application.StartupPath & "\Imported Keys\" & strTargetKey & ".ice", FileMode.Open)
+            fTarget = New FileStream(Application.StartupPath & "\Imported Keys\" & strTargetKey & ".ice", FileMode.Open, FileAccess.Read)
             srTarget = New StreamReader(fTarget)
 
             strTargetKeyData = srTarget.ReadToEnd()
@@ -706,7 +714,7 @@ Partial Public Class frmMain
             Dim fSource As FileStream
             Dim srSource As StreamReader
 
-            fSource = New FileStream(Application.StartupPath & "\Imported Keys\" & strSourceKey & ".ice", FileMode.Open)
+            fSource = New FileStream(Application.StartupPath & "\Imported Keys\" & strSourceKey & ".ice", FileMode.Open, FileAccess.Read)
             srSource = New StreamReader(fSource)
 
             strSourceKeyData = srSource.ReadToEnd()
@@ -721,7 +729,7 @@ Partial Public Class frmMain
             Dim fTarget As FileStream
             Dim srTarget As StreamReader
 
-            fTarget = New FileStream(Application.StartupPath & "\Public Keys\" & strTargetKey & ".ice", FileMode.Open)
+            fTarget = New FileStream(Application.StartupPath & "\Public Keys\" & strTargetKey & ".ice", FileMode.Open, FileAccess.Read)
             srTarget = New StreamReader(fTarget)
 
             strTargetKeyData = srTarget.ReadToEnd()
@@ -807,8 +815,9 @@ Partial Public Class frmMain
             Dim sr As StreamReader
             Dim strText As String
 
-            ' Only a missing file is caught. The title is updated before the text is read.
-            fToLoad = New FileStream(strFile, FileMode.Open)
+            ' Only a missing file is caught. The title is updated before the text is read. The file
+            ' is opened for reading alone, so a read-only file loads too.
+            fToLoad = New FileStream(strFile, FileMode.Open, FileAccess.Read)
             m_strFileName = ExtractFileName(strFile)
             m_strFullFilePath = strFile
             Me.Text = m_strFileName & " - ScrambleIC"

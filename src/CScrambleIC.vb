@@ -274,8 +274,9 @@ Public Class CScrambleIC
                             Next y
                         End If
                         postf = strLine.Substring(strLine.Length - 1)
-                        ' Only a line that Encrypt split is 46 characters long before its leading
-                        ' spaces and ends in the continuation mark; a shorter one keeps its "}".
+                        ' Encrypt splits a long line into pieces that are 46 characters here and
+                        ' end in the continuation mark, so only such a piece joins the next line;
+                        ' a shorter line keeps its "}".
                         If postf = "}"c And strLine.Length - x = 46 Then
                             strLine = strLine.Substring(0, strLine.Length - 1)
                         Else

@@ -18,7 +18,7 @@ Public Class KeyTests
     End Sub
 
     <Fact>
-    Public Sub NewKeyRefusesABlankPasskeyAndAHolderWhoseKeyExists()
+    Public Sub NewKeyRefusesABlankPasskeyAHolderWhoseKeyExistsAndWhatDoesNotFit()
         ClearKeys()
         Dim existing = MakeKey(PublicKeys, "dave", "davepk")
         Using manager As New frmKeyManager, answers As New DialogAnswers(DialogAnswers.NewKey("erin", ""), "OK", DialogAnswers.NewKey("dave", "other"), "OK",

@@ -534,14 +534,13 @@ Public Class CScrambleIC
                 Delete(0) ' The 0 index is deadly to a linked list
             End Sub
 
-            Private Function Shuffle(ByRef Sequence() As Integer)
+            Private Sub Shuffle(ByRef Sequence() As Integer)
                 ' Implements the Knuth-Fisher-Yates shuffle to handle array 
                 ' randomization.
                 Dim count, rand As Long
                 Dim temp, tempFinal As Integer
                 Dim arr() As Integer
                 count = Sequence.Length
-                ReDim arr(count)
                 arr = Sequence.Clone()
 
                 For i As Integer = 0 To (count - 1)
@@ -558,7 +557,7 @@ Public Class CScrambleIC
                         arr(rand) = tempFinal
                     End If
                 Next i
-            End Function
+            End Sub
 
             Public Function Pop() As Integer
                 Dim ia(m_iaIDX.Length - 2) As Integer
@@ -568,7 +567,6 @@ Public Class CScrambleIC
                 For i As Integer = 0 To ia.Length - 1
                     ia(i) = m_iaIDX(i + 1)
                 Next i
-                ReDim m_iaIDX(ia.Length - 1)
                 m_iaIDX = ia
 
                 Return i0
@@ -591,7 +589,6 @@ Public Class CScrambleIC
                         i0 += 1
                     End If
                 Next i
-                ReDim m_iaIDX(ia.Length - 1)
                 m_iaIDX = ia
             End Sub
 
@@ -639,7 +636,6 @@ Public Class CScrambleIC
             Next i
 
             ' Empty our index, too
-            If Not IsNothing(m_IDX) Then m_IDX = Nothing
             m_IDX = New CIDX(m_caChars.Length - 1)
 
             ' Reset internal markers

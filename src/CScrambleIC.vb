@@ -92,7 +92,7 @@ Public Class CScrambleIC
                 x = 0
                 For y = 0 To strLine.Length - 1
                     If strLine.Chars(y) <> " "c Then Exit For
-                    If strLine.Chars(y) = " "c Then x += 1
+                    x += 1
                 Next y
                 strLines(i) = strLine.Substring(x)
                 strLines(i) = Chr(x + 32 + 1) & strLines(i) ' I would trim all leading spaces and dump the number on the front of the encrypted data, but no - this way it's more confusing. heh.
@@ -331,11 +331,11 @@ Public Class CScrambleIC
 
     Private Function DecryptLine(ByVal strLine As String) As String
         Dim strBuff As String = ""
-        Dim pk As Integer = AscW(strLine.Substring(0)) - 32
+        Dim i As Integer = AscW(strLine) - 32
 
-        While Not strLine(pk) = Chr(__terminus)
-            strBuff += strLine(pk)
-            pk += 1
+        While Not strLine(i) = Chr(__terminus)
+            strBuff += strLine(i)
+            i += 1
         End While
         Return strBuff
     End Function
@@ -438,7 +438,7 @@ Public Class CScrambleIC
             ' Decrypt the PK if this is the source key and configure
             If bRequirePK Then
                 tmpKey.PK = DecryptPK(lines(2))
-                tmpKey.PKLength = Integer.Parse(AscW(DescrambleLine(tmpKey.PK.Substring(tmpKey.PK.Length - 1))) - 32)
+                tmpKey.PKLength = AscW(DescrambleLine(tmpKey.PK.Substring(tmpKey.PK.Length - 1))) - 32
                 tmpKey.PK = tmpKey.PK.Substring(0, tmpKey.PK.Length - 1)
                 ' Hash (disposable)
                 tmpKey.Hash = DecryptLine(lines(3))
@@ -497,10 +497,10 @@ Public Class CScrambleIC
 
     Private Class CCog
         Public C1, C2, C3 As Integer
-        Public Sub New(ByVal c As Integer, ByVal cc As Integer, ByVal ccc As Integer)
-            C1 = c
-            C2 = cc
-            C3 = ccc
+        Public Sub New(ByVal iCog1 As Integer, ByVal iCog2 As Integer, ByVal iCog3 As Integer)
+            C1 = iCog1
+            C2 = iCog2
+            C3 = iCog3
         End Sub
     End Class
 

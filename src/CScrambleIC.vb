@@ -41,7 +41,7 @@ Public Class CScrambleIC
 
         ' Set our alphanumeric data, and our Code data (which code data gets overritten later)
         For i = 0 To m_alphanum.Length - 1
-            m_alphanum(i) = Chr(i + 32)
+            m_alphanum(i) = Chr(i + CBlock.__alpha)
             m_code(i) = m_alphanum(i)
         Next i
     End Sub
@@ -95,7 +95,7 @@ Public Class CScrambleIC
                     x += 1
                 Next y
                 strLines(i) = strLine.Substring(x)
-                strLines(i) = Chr(x + 32 + 1) & strLines(i) ' I would trim all leading spaces and dump the number on the front of the encrypted data, but no - this way it's more confusing. heh.
+                strLines(i) = Chr(x + CBlock.__alpha + 1) & strLines(i) ' I would trim all leading spaces and dump the number on the front of the encrypted data, but no - this way it's more confusing. heh.
             Next i
 
             ' Rebuild the text database
@@ -183,7 +183,7 @@ Public Class CScrambleIC
         Catch exc As EncryptionException
             Throw exc
         End Try
-        block.PutChar(0, Chr(i + 32))
+        block.PutChar(0, Chr(i + CBlock.__alpha))
         ' Fill the block with encrypted data
         For n As Integer = 0 To strLine.Length - 1
             block.PutChar(i, strLine.Chars(n))
@@ -206,7 +206,7 @@ Public Class CScrambleIC
             Catch exc As EncryptionException
                 Throw exc
             End Try
-            block.PutChar(r, Chr(i + 32))
+            block.PutChar(r, Chr(i + CBlock.__alpha))
             block.PutChar(i, strPK.Chars(n))
             r = i + 1
         Next n
@@ -267,7 +267,7 @@ Public Class CScrambleIC
                     ' Only decrypt non-zero-length lines
                     ' Have to do a little copy and paste thing here, as the amount of leading spaces differs from line to line.
                     If strLine.Length > 0 Then
-                        x = AscW(pref) - 32 - 1
+                        x = AscW(pref) - CBlock.__alpha - 1
                         If x > 0 Then
                             For y = 1 To x
                                 strLine = " " & strLine
@@ -331,7 +331,7 @@ Public Class CScrambleIC
 
     Private Function DecryptLine(ByVal strLine As String) As String
         Dim strBuff As String = ""
-        Dim i As Integer = AscW(strLine) - 32
+        Dim i As Integer = AscW(strLine) - CBlock.__alpha
 
         While Not strLine(i) = Chr(__terminus)
             strBuff += strLine(i)
@@ -349,7 +349,7 @@ Public Class CScrambleIC
             p = 0
             a = 0
             While Not strPK(p) = Chr(__terminus)
-                a = AscW(strPK(p)) - 32
+                a = AscW(strPK(p)) - CBlock.__alpha
                 strBuff &= strPK(a)
                 p = a + 1
             End While
@@ -386,7 +386,7 @@ Public Class CScrambleIC
             ' Encrypt cogs
             strBuff &= EncryptLine(GenerateCogs())
             ' Append length to PK
-            strBuff &= EncryptPK(ScrambleLine(strPK & Chr(strPK.Length + 32)))
+            strBuff &= EncryptPK(ScrambleLine(strPK & Chr(strPK.Length + CBlock.__alpha)))
 
             ' Now add a random block of data (the key's hash).
             Dim block As New CBlock(20)
@@ -438,7 +438,7 @@ Public Class CScrambleIC
             ' Decrypt the PK if this is the source key and configure
             If bRequirePK Then
                 tmpKey.PK = DecryptPK(lines(2))
-                tmpKey.PKLength = AscW(DescrambleLine(tmpKey.PK.Substring(tmpKey.PK.Length - 1))) - 32
+                tmpKey.PKLength = AscW(DescrambleLine(tmpKey.PK.Substring(tmpKey.PK.Length - 1))) - CBlock.__alpha
                 tmpKey.PK = tmpKey.PK.Substring(0, tmpKey.PK.Length - 1)
                 ' Hash (disposable)
                 tmpKey.Hash = DecryptLine(lines(3))
@@ -608,7 +608,7 @@ Public Class CScrambleIC
 
 #Region "Class Construction/Destruction"
         ' Constructor
-        Public Sub New(Optional ByVal bs As Integer = 92)
+        Public Sub New(Optional ByVal bs As Integer = __buffsize)
             ' Set our block size
             m_iSize = bs
             ' Set the block and index
@@ -666,7 +666,7 @@ Public Class CScrambleIC
             Dim i As Integer = 0
 
             Do While (i < __alpha Or i > __omega)
-                i = Int(93 * NextRandom() + 32)
+                i = Int(93 * NextRandom() + __alpha)
                 ' Dont let the separator or comma occur
                 If i = 34 Then i = 0 ' "
             Loop
@@ -676,7 +676,7 @@ Public Class CScrambleIC
             Dim i As Integer = 0
 
             Do While (i < __alpha Or i > __omega)
-                i = Int(93 * NextRandom() + 32)
+                i = Int(93 * NextRandom() + __alpha)
                 ' Dont let the separator or comma occur
                 If i = 34 Then i = 0 ' "
             Loop
@@ -704,7 +704,7 @@ Public Class CScrambleIC
 
                 ' Random string generation mode
                 Reset()
-                i = Nothing
+                i = __null
                 If m_caChars.Length - len - 1 < 1 Then Throw New EncryptionException("The text is too long to fit in a block of " & m_iSize & " characters.")
                 ' Fetch our next available slot, accounting for run-off room
                 Do While (i = __null Or (m_caChars.Length - len - 1) < i)

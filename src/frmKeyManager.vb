@@ -35,12 +35,8 @@ Public Class frmKeyManager
     End Sub
 
     Private Sub barMain_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles barMain.ButtonClick
-        Dim lTag As Object
-
-        lTag = e.Button.Tag
-
         ' These strings must match the Tag values set on the toolbar buttons in the designer.
-        Select Case lTag
+        Select Case e.Button.Tag
             Case "NewKey"
                 NewKey()
 
@@ -147,8 +143,6 @@ Public Class frmKeyManager
                 End Try
             Next
 
-            aColKeysToDelete = Nothing
-
             aColKeysToDelete = New Collection
 
             lKeys = Me.lvwImportedKeys.CheckedItems
@@ -184,14 +178,14 @@ Public Class frmKeyManager
         Me.Hide()
     End Sub
 
-    Private Sub AddKeyToListView(ByVal lvw As ListView, ByVal name As String, ByVal strdate As Date, ByVal uses As Integer)
+    Private Sub AddKeyToListView(ByVal lvw As ListView, ByVal name As String, ByVal dateCreated As Date, ByVal uses As Integer)
         Dim iItem As ListViewItem
 
         ' Column order is checkbox (empty text), holder name, then date, matching the designer's
         ' column headers.
         iItem = lvw.Items.Add("")
         iItem.SubItems.Add(name)
-        iItem.SubItems.Add(strdate.ToString)
+        iItem.SubItems.Add(dateCreated.ToString)
     End Sub
 
     Private Sub RemoveKeyFromListView(ByVal lvw As ListView, ByVal name As String)
@@ -240,12 +234,12 @@ Public Class frmKeyManager
     End Sub
 
     Public Sub ScanKeys()
-        Dim aKeyInfoArray As CScrambleIC.KeyData
+        Dim lKeyInfo As CScrambleIC.KeyData
         Dim iceScrambleIC As CScrambleIC
         Dim lFile As System.IO.FileInfo
         Dim fsFileRead As System.IO.FileStream
         Dim sr As System.IO.StreamReader
-        Dim lIceText As Object
+        Dim lIceText As String
         Dim lCount As Integer
 
         'Public Keys
@@ -263,8 +257,8 @@ Public Class frmKeyManager
 
         'Get the list of keys
         Dim di As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(Application.StartupPath & "\Public Keys\")
-        Dim piceFiles() As System.IO.FileInfo = di.GetFiles("*.ice")
-        For Each lFile In piceFiles
+        Dim aIceFiles() As System.IO.FileInfo = di.GetFiles("*.ice")
+        For Each lFile In aIceFiles
             fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
             sr = New System.IO.StreamReader(fsFileRead)
             lIceText = sr.ReadToEnd
@@ -272,9 +266,9 @@ Public Class frmKeyManager
 
             iceScrambleIC = New CScrambleIC
             ' The listed name comes from the token contents, not the file name.
-            aKeyInfoArray = iceScrambleIC.ParseKey(lIceText, False)
-            AddKeyToListView(lvwMyPublicKeys, aKeyInfoArray.Name, aKeyInfoArray.DateCreated, 0)
-            m_aPublicKeyNames.Add(aKeyInfoArray.Name, aKeyInfoArray.Name)
+            lKeyInfo = iceScrambleIC.ParseKey(lIceText, False)
+            AddKeyToListView(lvwMyPublicKeys, lKeyInfo.Name, lKeyInfo.DateCreated, 0)
+            m_aPublicKeyNames.Add(lKeyInfo.Name, lKeyInfo.Name)
         Next
 
         'Imported Keys
@@ -283,18 +277,18 @@ Public Class frmKeyManager
 
         'Get the list of keys
         di = New System.IO.DirectoryInfo(Application.StartupPath & "\Imported Keys\")
-        piceFiles = di.GetFiles("*.ice")
-        For lCount = 0 To piceFiles.Length - 1
-            lFile = piceFiles(lCount)
+        aIceFiles = di.GetFiles("*.ice")
+        For lCount = 0 To aIceFiles.Length - 1
+            lFile = aIceFiles(lCount)
             fsFileRead = New System.IO.FileStream(lFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
             sr = New System.IO.StreamReader(fsFileRead)
             lIceText = sr.ReadToEnd
             sr.Close()
 
             iceScrambleIC = New CScrambleIC
-            aKeyInfoArray = iceScrambleIC.ParseKey(lIceText, False)
-            AddKeyToListView(lvwImportedKeys, aKeyInfoArray.Name, aKeyInfoArray.DateCreated, 0)
-            m_aImportedKeyNames.Add(aKeyInfoArray.Name, aKeyInfoArray.Name)
+            lKeyInfo = iceScrambleIC.ParseKey(lIceText, False)
+            AddKeyToListView(lvwImportedKeys, lKeyInfo.Name, lKeyInfo.DateCreated, 0)
+            m_aImportedKeyNames.Add(lKeyInfo.Name, lKeyInfo.Name)
         Next
 
     End Sub

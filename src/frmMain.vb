@@ -331,7 +331,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuHelpTopics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpTopics.Click
-        Dim objProcess As New Process
         Dim fHelp As FileStream
 
         Try
@@ -789,21 +788,20 @@ Partial Public Class frmMain
 
         Dim result As DialogResult
 
-        result = MessageBox.Show("The text in the " & m_strFileName & " file has changed." & ControlChars.CrLf & "" & ControlChars.CrLf & "Do you want to save the changes?", "ScrambleIC", _
+        result = MessageBox.Show("The text in the " & m_strFileName & " file has changed." & ControlChars.CrLf & ControlChars.CrLf & "Do you want to save the changes?", "ScrambleIC", _
         MessageBoxButtons.YesNoCancel)
 
         Return result
     End Function
 
     Private Function ExtractFileName(ByVal fullPath As String) As String
-        Dim strTemp As String = fullPath
         Dim strFile As String
         Dim aStrings As String()
         Dim sepChars As Char() = New Char() {"\"c}
 
         ' Only backslashes are split; a path without one is returned whole. For example,
         ' C:\a\b.txt gives b.txt.
-        aStrings = strTemp.Split(sepChars)
+        aStrings = fullPath.Split(sepChars)
         strFile = aStrings(aStrings.Length - 1)
 
         Return strFile

@@ -1,4 +1,4 @@
-''' <summary>The jobs of the main window, frmMain, with the dialogs it opens.</summary>
+''' <summary>What the main window, frmMain, does, with the dialogs it opens.</summary>
 Public Class EditorTests
 
     <Fact>

@@ -2,7 +2,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Answers the modal dialogs that a job opens, in the order they appear, from a timer that ticks
+''' Answers the modal dialogs that a test opens, in the order they appear, from a timer that ticks
 ''' inside their modal loops. A String answers a message box by clicking the button of that text;
 ''' an Action(Of Form) acts on any other dialog. Each message box's text is kept in Messages.
 ''' </summary>
